@@ -19,6 +19,9 @@ Public Class Form1
         Width = 800
         Height = 600
 
+        'ページのスクリプトから window.external として呼ばれる
+        WebKitBrowser1.ObjectForScripting = Me
+
         ' The first page is built through the same handler as the button. This relies on the
         ' designer default values in ToolStripTextBox1 and ToolStripTextBox2.
         ToolStripButton2.PerformClick()
@@ -143,6 +146,12 @@ Public Class Form1
         html += "</html>" & vbCrLf
         Return html
     End Function
+
+    'クリック地点の緯度経度をステータスバーに表示（window.external.MouseClick）
+    Public Shadows Sub MouseClick(lat As Double, lng As Double)
+        ToolStripStatusLabel2.Text = lat.ToString
+        ToolStripStatusLabel4.Text = lng.ToString
+    End Sub
 
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
 

@@ -83,6 +83,16 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub MapClickShowsLatitudeAndLongitudeInStatusBar()
+        Using form = OpenForm()
+            Dim external As Object = form.WebKitBrowser1.ObjectForScripting
+            external.MouseClick(35.25, 139.5)
+            Assert.Equal("35.25", form.ToolStripStatusLabel2.Text)
+            Assert.Equal("139.5", form.ToolStripStatusLabel4.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GoogleMapButtonCentresOnTypedPoint()
         Using form = OpenForm()
             form.ToolStripTextBox1.Text = "34.25"

@@ -16,6 +16,8 @@ Public Class WebKitBrowser
 
     Public Property Url As Uri
 
+    Public Property ObjectForScripting As Object
+
     Public Property DocumentText As String
         Get
             Return _documentText
