@@ -153,8 +153,12 @@ Public Class Form1
         ToolStripStatusLabel4.Text = lng.ToString
     End Sub
 
+    'ポイント移動（ページの moveToPoint を呼ぶ）
     Private Sub ToolStripButton1_Click(sender As Object, e As EventArgs) Handles ToolStripButton1.Click
-
+        Dim strLat As String = ToolStripTextBox1.Text
+        Dim strLng As String = ToolStripTextBox2.Text
+        Dim strTitle As String = ToolStripTextBox3.Text
+        WebKitBrowser1.StringByEvaluatingJavaScriptFromString("moveToPoint(" & Double.Parse(strLat).ToString & "," & Double.Parse(strLng).ToString & "," & ToJsStringLiteral(strTitle) & ");")
     End Sub
 
 

@@ -93,6 +93,17 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
+    Public Sub PointButtonHandsMoveToPointToPage()
+        Using form = OpenForm()
+            form.ToolStripTextBox1.Text = "34.25"
+            form.ToolStripTextBox2.Text = "135.5"
+            form.ToolStripTextBox3.Text = "駅'前"
+            form.ToolStripButton1.PerformClick()
+            Assert.EndsWith("moveToPoint(34.25,135.5,""駅\u0027前"");", form.WebKitBrowser1.Text)
+        End Using
+    End Sub
+
+    <Fact>
     Public Sub GoogleMapButtonCentresOnTypedPoint()
         Using form = OpenForm()
             form.ToolStripTextBox1.Text = "34.25"

@@ -1,6 +1,6 @@
 ' Stand-in for WebKit.NET's WebKitBrowser (a Windows-only browser engine, served by no registry).
 ' It loads nothing and runs no script: it shows the page source last given to DocumentText as
-' plain text.
+' plain text, with the scripts handed to it below.
 Imports System.Windows.Forms
 
 Public Class WebKitBrowser
@@ -27,5 +27,10 @@ Public Class WebKitBrowser
             Text = value
         End Set
     End Property
+
+    Public Function StringByEvaluatingJavaScriptFromString(script As String) As String
+        AppendText(Environment.NewLine & script)
+        Return String.Empty
+    End Function
 
 End Class
