@@ -1,5 +1,6 @@
 Option Strict On
 Option Explicit On
+Imports System.Globalization
 Imports System.IO
 
 Public Class Form1
@@ -33,9 +34,10 @@ Public Class Form1
         'DocumentTextが表示するHTML
         Dim strLat As String = ToolStripTextBox1.Text
         Dim strLng As String = ToolStripTextBox2.Text
-        ' Double.Parse throws before DocumentText is assigned, so when the text is not a number
-        ' the page already shown stays in place.
-        WebKitBrowser1.DocumentText = kokudoOpenLayers2(Double.Parse(strLat), Double.Parse(strLng))
+        ' When the text is not a number, the page already shown stays in place.
+        Dim lat, lng As Double
+        If Not Double.TryParse(strLat, NumberStyles.Float, CultureInfo.InvariantCulture, lat) OrElse Not Double.TryParse(strLng, NumberStyles.Float, CultureInfo.InvariantCulture, lng) Then Return
+        WebKitBrowser1.DocumentText = kokudoOpenLayers2(lat, lng)
     End Sub
 
     Private Function kokudoOpenLayers2(ByRef lat As Double, ByRef lng As Double) As String
@@ -49,8 +51,8 @@ Public Class Form1
         html += "var map = null;" & vbCrLf
         html += "var markers = null;" & vbCrLf
         '初期表示位置
-        html += "var initCX = " & lng.ToString.Trim & ";" & vbCrLf
-        html += "var initCY = " & lat.ToString.Trim & ";" & vbCrLf
+        html += "var initCX = " & lng.ToString(CultureInfo.InvariantCulture).Trim & ";" & vbCrLf
+        html += "var initCY = " & lat.ToString(CultureInfo.InvariantCulture).Trim & ";" & vbCrLf
         '初期表示倍率
         html += "var initZoomLv = 4;" & vbCrLf
         html += "var projection900913 = new OpenLayers.Projection(""EPSG:900913"");" & vbCrLf
@@ -158,37 +160,42 @@ Public Class Form1
         Dim strLat As String = ToolStripTextBox1.Text
         Dim strLng As String = ToolStripTextBox2.Text
         Dim strTitle As String = ToolStripTextBox3.Text
-        WebKitBrowser1.StringByEvaluatingJavaScriptFromString("moveToPoint(" & Double.Parse(strLat).ToString & "," & Double.Parse(strLng).ToString & "," & ToJsStringLiteral(strTitle) & ");")
+        Dim lat, lng As Double
+        If Not Double.TryParse(strLat, NumberStyles.Float, CultureInfo.InvariantCulture, lat) OrElse Not Double.TryParse(strLng, NumberStyles.Float, CultureInfo.InvariantCulture, lng) Then Return
+        WebKitBrowser1.StringByEvaluatingJavaScriptFromString("moveToPoint(" & lat.ToString(CultureInfo.InvariantCulture) & "," & lng.ToString(CultureInfo.InvariantCulture) & "," & ToJsStringLiteral(strTitle) & ");")
     End Sub
 
 
     Private Sub ToolStripButton3_Click(sender As Object, e As EventArgs) Handles ToolStripButton3.Click
-        Dim ofd As OpenFileDialog = New OpenFileDialog()
-        ofd.Filter = "GeoJSON Formats|*.json"
+        Using ofd As OpenFileDialog = New OpenFileDialog()
+            ofd.Filter = "GeoJSON Formats|*.json"
 
-        ofd.CheckFileExists = True
-        'ダイアログを表示する
-        If ofd.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
-            ' Cleared before reading so that a second file replaces the first one instead of being
-            ' appended to it.
-            stResult = ""
-            ' With Encoding.Default the file is read in the system ANSI code page. StreamReader
-            ' still switches to UTF-8 or UTF-16 when the file begins with a byte order mark.
-            Dim sr As StreamReader = New StreamReader(ofd.FileName, System.Text.Encoding.Default)
-            While (sr.Peek() >= 0)
-                Dim line As String = sr.ReadLine()
-                ' ReadLine drops the line terminator, so one is added back. An empty file leaves
-                ' stResult as an empty string.
-                stResult += line & Environment.NewLine
-            End While
-            sr.Close()
+            ofd.CheckFileExists = True
+            'ダイアログを表示する
+            If ofd.ShowDialog(Me) = System.Windows.Forms.DialogResult.OK Then
+                ' Cleared before reading so that a second file replaces the first one instead of being
+                ' appended to it.
+                stResult = ""
+                ' GeoJSON is read as UTF-8. StreamReader still switches to UTF-16 when the file
+                ' begins with a byte order mark.
+                Dim sr As StreamReader = New StreamReader(ofd.FileName, System.Text.Encoding.UTF8)
+                While (sr.Peek() >= 0)
+                    Dim line As String = sr.ReadLine()
+                    ' ReadLine drops the line terminator, so one is added back. An empty file leaves
+                    ' stResult as an empty string.
+                    stResult += line & Environment.NewLine
+                End While
+                sr.Close()
 
-            Dim strLat As String = ToolStripTextBox1.Text
-            Dim strLng As String = ToolStripTextBox2.Text
-            ' The page is rebuilt around the centre typed in the text boxes, not around the extent
-            ' of the loaded data.
-            WebKitBrowser1.DocumentText = OpenLayersGeoJson(Double.Parse(strLat), Double.Parse(strLng))
-        End If
+                Dim strLat As String = ToolStripTextBox1.Text
+                Dim strLng As String = ToolStripTextBox2.Text
+                ' The page is rebuilt around the centre typed in the text boxes, not around the extent
+                ' of the loaded data.
+                Dim lat, lng As Double
+                If Not Double.TryParse(strLat, NumberStyles.Float, CultureInfo.InvariantCulture, lat) OrElse Not Double.TryParse(strLng, NumberStyles.Float, CultureInfo.InvariantCulture, lng) Then Return
+                WebKitBrowser1.DocumentText = OpenLayersGeoJson(lat, lng)
+            End If
+        End Using
 
     End Sub
 
@@ -208,8 +215,8 @@ Public Class Form1
         html += "var map = null;" & vbCrLf
         html += "var markers = null;" & vbCrLf
         '初期表示位置
-        html += "var initCX = " & lng.ToString.Trim & ";" & vbCrLf
-        html += "var initCY = " & lat.ToString.Trim & ";" & vbCrLf
+        html += "var initCX = " & lng.ToString(CultureInfo.InvariantCulture).Trim & ";" & vbCrLf
+        html += "var initCY = " & lat.ToString(CultureInfo.InvariantCulture).Trim & ";" & vbCrLf
         '初期表示倍率
         html += "var initZoomLv = 4;" & vbCrLf
         html += "var projection900913 = new OpenLayers.Projection(""EPSG:900913"");" & vbCrLf
@@ -256,7 +263,8 @@ Public Class Form1
         html += "   ));" & vbCrLf
         'GeoJSON
         html += "   var featurecollection = " & ToJsStringLiteral(stResult) & ";" & vbCrLf
-        html += "   var geojson_format = new OpenLayers.Format.GeoJSON();" & vbCrLf
+        ' The file's coordinates are in degrees and are read into the map's Mercator metres.
+        html += "   var geojson_format = new OpenLayers.Format.GeoJSON({internalProjection: projection900913, externalProjection: projection4326});" & vbCrLf
         html += "   var vector_layer = new OpenLayers.Layer.Vector(""GeoJSON"",{styleMap: styleMap});" & vbCrLf
         ' Layer opacity is applied on top of fillOpacity 1, so the shapes draw half transparent.
         html += "   vector_layer.setOpacity(0.5);" & vbCrLf
@@ -394,7 +402,9 @@ Public Class Form1
     Private Sub ToolStripButton4_Click(sender As Object, e As EventArgs) Handles ToolStripButton4.Click
         Dim strLat As String = ToolStripTextBox1.Text
         Dim strLng As String = ToolStripTextBox2.Text
-        WebKitBrowser1.DocumentText = KokudoGooglemap(Double.Parse(strLat), Double.Parse(strLng))
+        Dim lat, lng As Double
+        If Not Double.TryParse(strLat, NumberStyles.Float, CultureInfo.InvariantCulture, lat) OrElse Not Double.TryParse(strLng, NumberStyles.Float, CultureInfo.InvariantCulture, lng) Then Return
+        WebKitBrowser1.DocumentText = KokudoGooglemap(lat, lng)
     End Sub
 
     Private Function KokudoGooglemap(ByRef lat As Double, ByRef lng As Double) As String
@@ -459,7 +469,7 @@ Public Class Form1
         html += "       var options = {" & vbCrLf
         html += "           zoom: 10," & vbCrLf
         ' google.maps.LatLng takes latitude first, unlike OpenLayers.LonLat.
-        html += "           center: new google.maps.LatLng(" & lat.ToString.Trim & "," & lng.ToString.Trim & ")," & vbCrLf
+        html += "           center: new google.maps.LatLng(" & lat.ToString(CultureInfo.InvariantCulture).Trim & "," & lng.ToString(CultureInfo.InvariantCulture).Trim & ")," & vbCrLf
         html += "           overviewMapControl:true," & vbCrLf
         html += "           scaleControl: true," & vbCrLf
         html += "           mapTypeControlOptions: {" & vbCrLf

@@ -49,13 +49,13 @@ Public Class Form1Tests
             Assert.Contains("var initCY = 34.25;", page)
 
             form.ToolStripTextBox1.Text = "北緯"
-            Assert.Throws(Of FormatException)(Sub() form.ToolStripButton2.PerformClick())
+            form.ToolStripButton2.PerformClick()
             Assert.Same(page, form.WebKitBrowser1.DocumentText)
         End Using
     End Sub
 
     <Fact>
-    Public Sub GeoJsonButtonDrawsChosenFileAndCancelKeepsIt()
+    Public Sub GeoJsonButtonDrawsChosenFileAndCancelOrBadLatitudeKeepsIt()
         Dim first = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".json")
         Dim second = Path.Combine(Path.GetTempPath(), Guid.NewGuid().ToString() & ".json")
         File.WriteAllText(first, "{""name"":""a<b""}")
@@ -68,12 +68,17 @@ Public Class Form1Tests
                 Dim page = form.WebKitBrowser1.DocumentText
                 Assert.Contains("var featurecollection = ""{\u0022name\u0022:\u0022a\u003cb\u0022}" & newLine & """;", page)
                 Assert.Contains("var initCY = 34.25;", page)
+                Assert.Contains("new OpenLayers.Format.GeoJSON({internalProjection: projection900913, externalProjection: projection4326});", page)
 
                 LoadGeoJson(form, second)
                 page = form.WebKitBrowser1.DocumentText
                 Assert.Contains("var featurecollection = ""{\u0022type\u0022:\u0022FeatureCollection\u0022}" & newLine & """;", page)
 
                 LoadGeoJson(form, Nothing)
+                Assert.Same(page, form.WebKitBrowser1.DocumentText)
+
+                form.ToolStripTextBox1.Text = "北緯"
+                LoadGeoJson(form, first)
                 Assert.Same(page, form.WebKitBrowser1.DocumentText)
             End Using
         Finally
@@ -93,18 +98,23 @@ Public Class Form1Tests
     End Sub
 
     <Fact>
-    Public Sub PointButtonHandsMoveToPointToPage()
+    Public Sub PointButtonHandsMoveToPointToPageAndIgnoresEmptyLongitude()
         Using form = OpenForm()
             form.ToolStripTextBox1.Text = "34.25"
             form.ToolStripTextBox2.Text = "135.5"
             form.ToolStripTextBox3.Text = "駅'前"
             form.ToolStripButton1.PerformClick()
             Assert.EndsWith("moveToPoint(34.25,135.5,""駅\u0027前"");", form.WebKitBrowser1.Text)
+
+            Dim shown = form.WebKitBrowser1.Text
+            form.ToolStripTextBox2.Text = ""
+            form.ToolStripButton1.PerformClick()
+            Assert.Equal(shown, form.WebKitBrowser1.Text)
         End Using
     End Sub
 
     <Fact>
-    Public Sub GoogleMapButtonCentresOnTypedPoint()
+    Public Sub GoogleMapButtonCentresOnTypedPointAndKeepsPageOnBadLongitude()
         Using form = OpenForm()
             form.ToolStripTextBox1.Text = "34.25"
             form.ToolStripTextBox2.Text = "135.5"
@@ -112,6 +122,10 @@ Public Class Form1Tests
             Dim page = form.WebKitBrowser1.DocumentText
             Assert.Contains("map.mapTypes.set(""cj4japan"", new CJ4MapType());", page)
             Assert.Contains("center: new google.maps.LatLng(34.25,135.5),", page)
+
+            form.ToolStripTextBox2.Text = "東経"
+            form.ToolStripButton4.PerformClick()
+            Assert.Same(page, form.WebKitBrowser1.DocumentText)
         End Using
     End Sub
 
