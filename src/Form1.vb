@@ -17,9 +17,6 @@ Public Class Form1
         Width = 800
         Height = 600
 
-        Width = 800
-        Height = 600
-
         'ページのスクリプトから window.external として呼ばれる
         WebKitBrowser1.ObjectForScripting = Me
 
