@@ -98,7 +98,6 @@ Public Class Form1
         html += "function onMouseClick(evt) {" & vbCrLf
         html += "   // クリック地点の座標を取得" & vbCrLf
         html += "   var lonlat = map.getLonLatFromViewPortPx(evt.xy);" & vbCrLf
-        html += "   var lonlat2 = map.getLonLatFromViewPortPx(evt.xy);" & vbCrLf
         html += "   // 地図座標に変換" & vbCrLf
         ' The click position comes back in Mercator metres and is converted to degrees before it
         ' is shown.
