@@ -131,7 +131,7 @@ Public Class Form1
         html += "</head>" & vbCrLf
         html += "<body onload=""init();"">" & vbCrLf
         ' The map takes 80% of the height so the coordinate form named sample fits below it. The
-        ' click and move handlers write into that form.
+        ' click handler writes into that form.
         html += "<div id=""map"" name=""map"" style=""width: 100%; height:80%;""></div>" & vbCrLf
         html += "<form name=""sample"">" & vbCrLf
         html += "<div>チェックのためのhtml出力</div>" & vbCrLf
